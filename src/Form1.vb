@@ -122,15 +122,15 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Rebuilds the month for the chosen year. It still parses cbo_month.Text, where typed
-    ''' non-numeric text throws FormatException. It needs the six grid rows that Form1_Load creates.
+    ''' Rebuilds the month for the chosen year. Typed text that is no number, or a month outside 1
+    ''' to 12, is ignored. It needs the six grid rows that Form1_Load creates.
     ''' </summary>
     Private Sub cbo_year_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbo_year.SelectedIndexChanged
 
         Dim YearW As Integer
         Dim MonthW As Integer
-        YearW = Int32.Parse(cbo_year.Text)
-        MonthW = Int32.Parse(cbo_month.Text)
+        If Not Int32.TryParse(cbo_year.Text, YearW) Then Exit Sub
+        If Not Int32.TryParse(cbo_month.Text, MonthW) OrElse MonthW < 1 OrElse MonthW > 12 Then Exit Sub
         CalenderArraySave(YearW, MonthW)
 
         For xx = 0 To 5
@@ -166,8 +166,8 @@ Public Class Form1
 
         Dim YearW As Integer
         Dim MonthW As Integer
-        YearW = Int32.Parse(cbo_year.Text)
-        MonthW = Int32.Parse(cbo_month.Text)
+        If Not Int32.TryParse(cbo_year.Text, YearW) Then Exit Sub
+        If Not Int32.TryParse(cbo_month.Text, MonthW) OrElse MonthW < 1 OrElse MonthW > 12 Then Exit Sub
         CalenderArraySave(YearW, MonthW)
 
         For xx = 0 To 5

@@ -295,13 +295,14 @@ Module SubModule
             HolidayItem(0, cntIndex) = "海の日"
             HolidayItem(1, cntIndex) = YY
             HolidayItem(2, cntIndex) = "7"
-            HolidayItem(3, cntIndex) = "20"
-            If HolidayCheck(YY, 7, 20) Then
+            KEY = GetWeekDay(YY, 7, 2, 3)
+            HolidayItem(3, cntIndex) = CStr(KEY)
+            If HolidayCheck(YY, 7, KEY) Then
                 cntIndex = cntIndex + 1
                 HolidayItem(0, cntIndex) = "振替休日"
                 HolidayItem(1, cntIndex) = YY
                 HolidayItem(2, cntIndex) = "7"
-                HolidayItem(3, cntIndex) = "21"
+                HolidayItem(3, cntIndex) = CStr(KEY + 1)
             End If
         End If
 
@@ -419,7 +420,7 @@ Module SubModule
                 HolidayItem(2, cntIndex) = "12"
                 HolidayItem(3, cntIndex) = "24"
             End If
-        ElseIf YY > "2020" Then
+        ElseIf YY > "2019" Then
             HolidayItem(0, cntIndex) = "天皇誕生日"
             HolidayItem(1, cntIndex) = YY
             HolidayItem(2, cntIndex) = "2"
@@ -433,7 +434,7 @@ Module SubModule
             End If
 
         Else
-            ' 2019 and 2020 get no entry, so the slot reserved above is given back. This keeps
+            ' 2019 gets no entry, so the slot reserved above is given back. This keeps
             ' HolidayCnt on the last filled slot.
             cntIndex = cntIndex - 1
         End If
@@ -501,15 +502,18 @@ Module SubModule
         CsvFileData.TrimWhiteSpace = True
         ItemCnt = 0
 
-        Do Until CsvFileData.EndOfData
-            strText = CsvFileData.ReadFields
-            ItemCnt = ItemCnt + 1
-            Item(0, ItemCnt) = strText(0) '予定
-            Item(1, ItemCnt) = strText(1) '年
-            Item(2, ItemCnt) = strText(2) '月
-            Item(3, ItemCnt) = strText(3) '日
-        Loop
-        CsvFileData.Close()
+        Try
+            Do Until CsvFileData.EndOfData
+                strText = CsvFileData.ReadFields
+                ItemCnt = ItemCnt + 1
+                Item(0, ItemCnt) = strText(0) '予定
+                Item(1, ItemCnt) = strText(1) '年
+                Item(2, ItemCnt) = strText(2) '月
+                Item(3, ItemCnt) = strText(3) '日
+            Loop
+        Finally
+            CsvFileData.Close()
+        End Try
     End Sub
 
 End Module

@@ -54,6 +54,14 @@ Public Class Form1Tests
             Form.cbo_year.SelectedItem = CommonYear.ToString()
             Assert.Equal("1", Cell(Form, CInt(New DateTime(CommonYear, 2, 1).DayOfWeek)))
             Assert.DoesNotContain("29", Days(Form))
+
+            ' Typed text that is no year, or no month from 1 to 12, leaves the grid as it was.
+            Dim Shown As List(Of String) = Days(Form)
+            Form.cbo_year.Text = "abc"
+            Form.cbo_month.SelectedItem = "3"
+            Form.cbo_month.Text = "13"
+            Form.cbo_year.SelectedItem = LeapYear.ToString()
+            Assert.Equal(Shown, Days(Form))
         End Using
     End Sub
 
