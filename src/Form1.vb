@@ -1,9 +1,9 @@
 Public Class Form1
 
     '本日ボタン押下時
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btn_today.Click
+    Private Sub btn_today_Click(sender As Object, e As EventArgs) Handles btn_today.Click
 
-        today_year.Text = Now.ToString(String.Format("{0:yyyy}", Now))
+        today_year.Text = DateTime.Now.ToString("yyyy")
         today_month.Text = DateTime.Now.ToString("MM")
         today_day.Text = DateTime.Now.ToString("dd")
 
