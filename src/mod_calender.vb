@@ -69,7 +69,7 @@ Module mod_calender
 
     ''' <summary>
     ''' Returns the heading for a DayArray slot, where 1 is Sunday and 7 (0 mod 7) is Saturday. A
-    ''' negative Sw matches no case and returns an empty string.
+    ''' negative Sw that is no multiple of 7 matches no case and returns an empty string.
     ''' </summary>
     Public Function Yo(Sw As Integer) As String
 
@@ -184,10 +184,8 @@ Module mod_calender
 
         Dim YobiJPN As String() = {"日", "月", "火", "水", "木", "金", "土"}
 
-        Dim wEng As DayOfWeek
         Dim wNo As Integer
         Dim wJpn As String
-        wEng = wDate.DayOfWeek
         ' Weekday counts Sunday as 1 by default, hence the subtraction of 1 to index YobiJPN.
         wNo = Weekday(wDate)
         wJpn = YobiJPN(wNo - 1)
