@@ -1,5 +1,4 @@
 Imports System
-Imports System.Collections
 Imports System.Globalization
 Imports System.Windows
 Imports System.Windows.Controls
@@ -33,8 +32,6 @@ Module SubModule
     Private Sub AddRowsToMonthGrid(ByVal DaysInMonth As Integer, ByVal OffSetDays As Integer)
         wpfAddressCtrl.MonthViewGrid.RowDefinitions.Clear()
         Dim rowHeight As New GridLength(60, GridUnitType.Star)
-        Dim FirstDayOfMonth As DateTime = DateTime.Now.AddDays(-1 * (DateTime.Now.Day - 1))
-        Dim Remain As Integer = 7 - (CInt([Enum].ToObject(GetType(DayOfWeek), FirstDayOfMonth.AddDays(DaysInMonth - 1).DayOfWeek)) + 1)
         Dim rowindex As Integer
 
         ' Always six rows, whatever the month. A 31-day month that starts on a Saturday spans six
@@ -52,7 +49,7 @@ Module SubModule
     Public Sub GetMonth(ByVal Day As DateTime)
         wpfAddressCtrl.DisplayStartDate = Day
         Dim DaysInMonth As Integer = sysCal.GetDaysInMonth(wpfAddressCtrl.DisplayStartDate.Year, wpfAddressCtrl.DisplayStartDate.Month)
-        Dim FirstDayOfMonth As Integer = CInt([Enum].ToObject(GetType(DayOfWeek), wpfAddressCtrl.DisplayStartDate.DayOfWeek))
+        Dim FirstDayOfMonth As Integer = CInt(wpfAddressCtrl.DisplayStartDate.DayOfWeek)
         Dim currentWeekIndex As Integer = 0
         Dim blankFillTest As WeekOfDaysControls = New WeekOfDaysControls
         Dim dayOfMonthIndex As Integer
@@ -66,7 +63,7 @@ Module SubModule
         AddRowsToMonthGrid(DaysInMonth, FirstDayOfMonth)
 
         wpfAddressCtrl.MonthYearLabel.Content = " " & wpfAddressCtrl.DisplayStartDate.Year.ToString & "年 " &
-            MonthName(wpfAddressCtrl.DisplayStartDate.Month, False).ToString
+            MonthName(wpfAddressCtrl.DisplayStartDate.Month, False)
 
         ' Holidays and the CSV are rebuilt on every call, so CSV edits show on the next month
         ' change.
@@ -208,7 +205,7 @@ Module SubModule
         HolidayItem(2, cntIndex) = "3"
         ' Approximate equinox day, with (Y-1980)\4 as the leap-year correction. For 2024: 20.8431
         ' + 10.6565 - 11 = 20.4996, which truncates to 20.
-        KEY = CInt(CStr(Int(20.8431 + 0.242194 * (CInt(YY) - 1980) - ((CInt(YY) - 1980) \ 4))))
+        KEY = CInt(Int(20.8431 + 0.242194 * (CInt(YY) - 1980) - ((CInt(YY) - 1980) \ 4)))
         HolidayItem(3, cntIndex) = CStr(KEY)
 
         If HolidayCheck(YY, 3, KEY) Then
@@ -334,7 +331,7 @@ Module SubModule
         HolidayItem(2, cntIndex) = "9"
         ' For 2024: 23.2488 + 10.6565 - 11 = 22.905, which truncates to 22. That is a Sunday, so
         ' the 23rd is added as the substitute.
-        KEY = CInt(CStr(Int(23.2488 + 0.242194 * (CInt(YY) - 1980) - ((CInt(YY) - 1980) \ 4))))
+        KEY = CInt(Int(23.2488 + 0.242194 * (CInt(YY) - 1980) - ((CInt(YY) - 1980) \ 4)))
         HolidayItem(3, cntIndex) = CStr(KEY)
         If HolidayCheck(YY, 9, KEY) Then
             cntIndex = cntIndex + 1
@@ -491,7 +488,6 @@ Module SubModule
         End If
 
 
-        Dim ArrayList As New ArrayList
         ' Code page 932 is Japanese Shift_JIS. Each row needs at least four fields: entry text,
         ' year, month, day.
         CsvFileData = New Microsoft.VisualBasic.FileIO.TextFieldParser(FilePath, System.Text.Encoding.GetEncoding(932))
