@@ -51,7 +51,7 @@ Module SubModule
         Dim DaysInMonth As Integer = sysCal.GetDaysInMonth(wpfAddressCtrl.DisplayStartDate.Year, wpfAddressCtrl.DisplayStartDate.Month)
         Dim FirstDayOfMonth As Integer = CInt(wpfAddressCtrl.DisplayStartDate.DayOfWeek)
         Dim currentWeekIndex As Integer = 0
-        Dim blankFillTest As WeekOfDaysControls = New WeekOfDaysControls
+        Dim currentWeekRow As WeekOfDaysControls = New WeekOfDaysControls
         Dim dayOfMonthIndex As Integer
         Dim wkd As Integer
         Dim strRokuyou As String = Nothing
@@ -74,9 +74,9 @@ Module SubModule
             ' If we are on a Sunday, start a new row
             If dayOfMonthIndex <> 1 AndAlso Math.IEEERemainder(dayOfMonthIndex + FirstDayOfMonth - 1, 7) = 0 Then
                 ' The finished week is placed in the grid before a fresh row object replaces it.
-                Grid.SetRow(blankFillTest, currentWeekIndex)
-                wpfAddressCtrl.MonthViewGrid.Children.Add(blankFillTest)
-                blankFillTest = New WeekOfDaysControls
+                Grid.SetRow(currentWeekRow, currentWeekIndex)
+                wpfAddressCtrl.MonthViewGrid.Children.Add(currentWeekRow)
+                currentWeekRow = New WeekOfDaysControls
                 currentWeekIndex = currentWeekIndex + 1
             End If
             ' Create a new DayBox control to track daily appointments
@@ -136,13 +136,13 @@ Module SubModule
             ' We are operating on a specific day, that day's position in the week is:
             ' dayOfMonthIndex - (currentWeekIndex * 7) + offsetDays
             Grid.SetColumn(dayBox, dayOfMonthIndex - (currentWeekIndex * 7) + FirstDayOfMonth)
-            blankFillTest.WeekRowGrid.Children.Add(dayBox)
+            currentWeekRow.WeekRowGrid.Children.Add(dayBox)
         Next
 
         ' Add last week - in case the last week of the month has fewer days than a full week
         ' A blank row will not be added in the loop above 
-        Grid.SetRow(blankFillTest, currentWeekIndex)
-        wpfAddressCtrl.MonthViewGrid.Children.Add(blankFillTest)
+        Grid.SetRow(currentWeekRow, currentWeekIndex)
+        wpfAddressCtrl.MonthViewGrid.Children.Add(currentWeekRow)
     End Sub
     '祝日設定処理
 
